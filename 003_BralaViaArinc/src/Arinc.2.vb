@@ -132,7 +132,7 @@ Partial Public Class Arinc
     Declare Function ar_set_storage_mode Lib "CDEV_API.dll" (ByVal board As Short, ByVal flag As Short) As Short
     Declare Sub ar_sleep Lib "CDEV_API.dll" (ByVal sleep_ms As Integer)
     Declare Function ar_stop Lib "CDEV_API.dll" (ByVal board As Short) As Short
-    Declare Sub ar_version Lib "CDEV_API.dll" (ByRef version As String)
+    Declare Sub ar_version Lib "CDEV_API.dll" (ByVal version As String)
     Declare Sub ar_wait Lib "CDEV_API.dll" (ByVal nsecs As Single)
 #End Region
 

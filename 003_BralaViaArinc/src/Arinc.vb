@@ -198,6 +198,9 @@ Public Class Arinc
     Public Const ARU_HW_INTERRUPT_ENABLE As Integer = (29)
     Public Const ARU_HW_ENHANCE_CHECK As Integer = (30)
     Public Const ARU_HW_ENHANCE_UPDATE As Integer = (31)
+    Public Const AR_CONFIG_SYSTEM_CONTROL As Integer = (32)
+    Public Const AR_CONFIG_SYSTEM_CONTROL_TIME_TAG_RESOLUTION_MASK As Integer = (&H1)
+    Public Const AR_CONFIG_SYSTEM_CONTROL_CHANNEL_SELECT_MASK As Integer = (&H2)
 
     Public Const ARU_RX_MSG_COUNT As Integer = (35)
     '  sw only

@@ -56,14 +56,14 @@ namespace Arinc429Example
             /* Open the board */
             Status = Arinc.ar_open(board);
             // ar_close below runs on both paths, including after a failed open.
-            if (Status == Arinc.AR_STATUS_SUCCESS)
+            if (Status == Arinc.ARS_NORMAL)
             {
                 /* Get and verify device firmware version. Board verison in upper */
                 /* nibble of high byte of AR_CONFIG_NUM_DEVICES_FIRMWARE_VERSION. */
                 /* Buid vesion in lower nibble.                                   */
                 Status = Arinc.ar_get_device_config(board,
                                                      0,
-                                                     Arinc.AR_CONFIG_NUM_DEVICES_FIRMWARE_VERSION,
+                                                     Arinc.ARU_FW_VERSION,
                                                      ref byte_0);
 
                 // Both words start from the same byte; only the masks below differ, so their order
@@ -115,12 +115,12 @@ namespace Arinc429Example
                 /* Set wrap mode */
                 Status = Arinc.ar_set_device_config(board,
                                                      channel_tx,
-                                                     Arinc.AR_CONFIG_CHANNEL_WRAP_MODE,
+                                                     Arinc.ARU_RECV_MODE,
                                                      0);
 
                 Status = Arinc.ar_set_device_config(board,
                                                      channel_rx,
-                                                     Arinc.AR_CONFIG_CHANNEL_WRAP_MODE,
+                                                     Arinc.ARU_RECV_MODE,
                                                      0);
 
 
@@ -137,7 +137,7 @@ namespace Arinc429Example
 
 
                 /* Setup loop to get channel data */
-                timetag.timeTagFormat = Arinc.AR_TIMETAG_FORMAT_MICROSECONDS;
+                timetag.timeTagFormat = Arinc.AR_TIMETAG_INT_USEC_64BIT;
 
                 // The loop runs exactly ten passes with no delay, so how many words appear depends
                 // on how far the 50-rate schedule has advanced, not on the count here.
@@ -153,7 +153,7 @@ namespace Arinc429Example
                     // Only a status of AR_STATUS_DATA means a word was taken from the buffer; any
                     // other status leaves data and timetag from the previous pass, so nothing is
                     // printed.
-                    if (Status == Arinc.AR_STATUS_DATA)
+                    if (Status == Arinc.ARS_GOTDATA)
                     {
 
                         System.Console.WriteLine("Channel " + channel_tx +
@@ -167,14 +167,14 @@ namespace Arinc429Example
                     /* Get SNAPSHOT message for channel_rx */
                     status = Arinc.ar_get_latest_t(board,
                                                       channel_rx,
-                                                      Arinc.AR_TIMETAG_USE_MICROSECONDS,
+                                                      Arinc.AR_TIMETAG_INT_USEC_64BIT,
                                                       ref data,
                                                       ref timetag64);
 
 
                     // A zero word is treated as no snapshot yet, so a genuine all-zero word on the
                     // receive channel is never printed.
-                    if (status == Arinc.AR_STATUS_SUCCESS && data != 0)
+                    if (status == Arinc.ARS_NORMAL && data != 0)
                     {
                         System.Console.WriteLine("Channel " + channel_rx +
                                                 " snapshot message: $" +
