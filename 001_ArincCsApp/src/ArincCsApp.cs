@@ -151,7 +151,7 @@ namespace ArincCsApp
             }
             else
             {
-                OutputMessage(string.Format("Failed to open a session with Device {0}" + Environment.NewLine + "{1}", device, ar_get_error_as_managed_string(pStatus)));
+                OutputMessage(string.Format("Failed to open a session with Device {0}" + Environment.NewLine + "{1}" + Environment.NewLine, device, ar_get_error_as_managed_string(pStatus)));
             }
             return pStatus;
         }
@@ -339,7 +339,7 @@ namespace ArincCsApp
             pStatus = API.Close_Session(device);
             if (pStatus != 1)
             {
-                OutputMessage(string.Format("Failed to close the session with Device {0}" + Environment.NewLine + "{1}", device, ar_get_error_as_managed_string(pStatus)));
+                OutputMessage(string.Format("Failed to close the session with Device {0}" + Environment.NewLine + "{1}" + Environment.NewLine, device, ar_get_error_as_managed_string(pStatus)));
             }
             else
             {
