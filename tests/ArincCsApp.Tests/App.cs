@@ -3,7 +3,6 @@ using System.Linq;
 using System.Text.RegularExpressions;
 using System.Threading;
 using System.Windows.Forms;
-using ArincCsApp;
 using Xunit;
 
 namespace ArincCsApp.Tests
