@@ -147,6 +147,13 @@ static void schedule(message_t *m, int64_t from)
     m->sent = 0;
 }
 
+static short check_channel(short board, short channel)
+{
+    if (!ready(board))
+        return ARS_BRDNOTLOAD;
+    return channel < 0 || channel >= CHANNELS ? ARS_INVARG : ARS_NORMAL;
+}
+
 static short check_entries(int count, const AR_SCHEDULED_MSG_ENTRY_TYPE *entries)
 {
     for (int i = 0; i < count; i++)
@@ -365,16 +372,13 @@ static int64_t next_due(int channel)
 
 short ar_getnext_xt(short board, short channel, uint32_t *data, AR_TIMETAG_TYPE *timeTag)
 {
-    short status = ARS_NODATA;
+    short status;
     pthread_mutex_lock(&lock);
     int64_t now = now_us(), deadline = now + 1000000;
     for (;;)
     {
-        if (!ready(board) || channel < 0 || channel >= CHANNELS)
-        {
-            status = ready(board) ? ARS_INVARG : ARS_BRDNOTLOAD;
+        if ((status = check_channel(board, channel)) != ARS_NORMAL)
             break;
-        }
         advance(now);
         receiver_t *r = &receivers[channel];
         if (r->count > 0)
@@ -387,7 +391,10 @@ short ar_getnext_xt(short board, short channel, uint32_t *data, AR_TIMETAG_TYPE 
             break;
         }
         if (now >= deadline)
+        {
+            status = ARS_NODATA;
             break;
+        }
         int64_t wake = next_due(channel);
         if (wake < 0 || wake > deadline)
             wake = deadline;
@@ -402,19 +409,18 @@ short ar_getnext_xt(short board, short channel, uint32_t *data, AR_TIMETAG_TYPE 
 /* The label is not used to filter: the example passes its time-tag choice in its place. */
 int ar_get_latest_t(short board, short channel, unsigned short label, uint32_t *data, uint64_t *timeTag)
 {
-    int status = ARS_NODATA;
     (void)label;
     pthread_mutex_lock(&lock);
-    if (!ready(board) || channel < 0 || channel >= CHANNELS)
-        status = ready(board) ? ARS_INVARG : ARS_BRDNOTLOAD;
-    else
+    int status = check_channel(board, channel);
+    if (status == ARS_NORMAL)
     {
         advance(now_us());
-        if (receivers[channel].hasLatest)
+        if (!receivers[channel].hasLatest)
+            status = ARS_NODATA;
+        else
         {
             *data = receivers[channel].latest.data;
             *timeTag = receivers[channel].latest.timeTag;
-            status = ARS_NORMAL;
         }
     }
     pthread_mutex_unlock(&lock);
