@@ -59,7 +59,7 @@ namespace Arinc429Example
             if (Status == Arinc.ARS_NORMAL)
             {
                 /* Get and verify device firmware version. Board verison in upper */
-                /* nibble of high byte of AR_CONFIG_NUM_DEVICES_FIRMWARE_VERSION. */
+                /* nibble of high byte of ARU_FW_VERSION.                         */
                 /* Buid vesion in lower nibble.                                   */
                 Status = Arinc.ar_get_device_config(board,
                                                      0,
@@ -150,7 +150,7 @@ namespace Arinc429Example
                                                   ref timetag);
 
 
-                    // Only a status of AR_STATUS_DATA means a word was taken from the buffer; any
+                    // Only a status of ARS_GOTDATA means a word was taken from the buffer; any
                     // other status leaves data and timetag from the previous pass, so nothing is
                     // printed.
                     if (Status == Arinc.ARS_GOTDATA)
