@@ -137,7 +137,7 @@ namespace ArincCsApp
                 // For example, 0x23 gives major 2 and minor 3, shown as "2.3".
                 fwVersionMajor = (fwVersion & 0xF0) >> 4;
                 fwVersionMinor = (fwVersion & 0x0F);
-                mainForm.tbFwVersion.AppendText(fwVersionMajor.ToString("X1") + "." + fwVersionMinor.ToString("X1"));
+                mainForm.tbFwVersion.Text = fwVersionMajor.ToString("X1") + "." + fwVersionMinor.ToString("X1");
             }
 
             // pStatus here holds the result of Get_Device_Config, not Open_Session, so a failed
