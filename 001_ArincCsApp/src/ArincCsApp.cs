@@ -2,6 +2,7 @@ using System;
 using System.IO;
 using System.Linq;
 using System.Runtime.InteropServices;
+using System.Text;
 using System.Threading;
 using System.Windows.Forms;
 using ArincAPI;
@@ -28,7 +29,7 @@ namespace ArincCsApp
         public static int fwVersionMinor = 0;
 
         public static string filePath = "ArincCsApp.log";
-        public static string boardName;
+        public static StringBuilder boardName = new StringBuilder(256);
         public static string boardName1;
 
         public static AR_SCHEDULED_MSG_ENTRY_TYPE message = new AR_SCHEDULED_MSG_ENTRY_TYPE();
@@ -45,7 +46,7 @@ namespace ArincCsApp
             return Marshal.PtrToStringAnsi(API.Get_Error(error));
         }
 
-        public static string ar_get_boardname_as_managed_string(uint board, string boardName)
+        public static string ar_get_boardname_as_managed_string(uint board, StringBuilder boardName)
         {
             return Marshal.PtrToStringAnsi(API.Get_Board_Name(board, boardName));
         }
@@ -130,7 +131,7 @@ namespace ArincCsApp
 
                 // Query the device for it's firmware version number
                 pStatus = API.Get_Device_Config(device, 0, 20, ref fwVersion);
-                // boardName is never assigned, so whatever Get_Board_Name returns as a pointer is
+                // Get_Board_Name writes the name into boardName; what it returns as a pointer is
                 // what gets displayed.
                 boardName1 = ar_get_boardname_as_managed_string((UInt32)(device), boardName);
                 // The high nibble of fwVersion is the major number and the low nibble the minor.

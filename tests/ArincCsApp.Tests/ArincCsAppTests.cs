@@ -53,6 +53,7 @@ namespace ArincCsApp.Tests
                 app.WaitFor("^Successfully opened a session with Device 0");
                 app.WaitFor("^Detected an ARINC 429 simulated board having 8 transmit channels and 8 receive channels");
                 app.On(f => Assert.Equal("2.3", f.tbFwVersion.Text));
+                Assert.Equal("ARINC 429 simulated board", ArincFunctions.boardName.ToString());
 
                 app.Click(f => f.btnClose);
                 app.Click(f => f.btnOpen);

@@ -1,5 +1,6 @@
 using System;
 using System.Runtime.InteropServices;
+using System.Text;
 
 namespace ArincAPI
 {
@@ -96,7 +97,7 @@ namespace ArincAPI
         /// "CHANNEL 1" and for 575/708 this is the "PROJECT ID".
         /// </summary>
         [DllImport(dllPath, EntryPoint = "ar_get_boardname")]
-        public static extern IntPtr Get_Board_Name(UInt32 board, string boardName);
+        public static extern IntPtr Get_Board_Name(UInt32 board, StringBuilder boardName);
 
         /// <summary>
         /// Returns the board type of the desired board.
@@ -164,7 +165,7 @@ namespace ArincAPI
         /// Copies the receive filter table of a specific channel.
         /// </summary>
         [DllImport(dllPath, EntryPoint = "ar_getfilter")]
-        public static extern Int32 Get_Filter_Table(UInt32 board, UInt32 channel, string filterTable);
+        public static extern Int32 Get_Filter_Table(UInt32 board, UInt32 channel, byte[] filterTable);
 
         /// <summary>
         /// Gets the current receive label filter.
@@ -176,7 +177,7 @@ namespace ArincAPI
         /// Copies the label from most recent receive data match.
         /// </summary>
         [DllImport(dllPath, EntryPoint = "ar_get_latest")]
-        public static extern void Get_Latest(Int16 board, Int16 channel, UInt16 label, ref UInt32 data, string seq_num);
+        public static extern void Get_Latest(Int16 board, Int16 channel, UInt16 label, ref UInt32 data, ref byte seq_num);
 
         /// <summary>
         /// Copies the label from most recent receive data match with timetag.
