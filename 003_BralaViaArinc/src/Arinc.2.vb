@@ -108,9 +108,9 @@ Partial Public Class Arinc
     Declare Function ar_open Lib "CDEV_API.dll" (ByVal board As Short) As Short
     Declare Function ar_put_429_message Lib "CDEV_API.dll" (ByVal board As Short, ByVal channel As Short, ByVal data As Integer) As Short
     ''' <summary>
-    ''' numberWords is a 64-bit Long in .NET, while the words themselves are 16-bit Shorts.
+    ''' numberWords is a 32-bit Integer, while the words themselves are 16-bit Shorts.
     ''' </summary>
-    Declare Function ar_put_573_frame Lib "CDEV_API.dll" (ByVal board As Short, ByVal numberWords As Long, ByRef transmitCount As Integer, <[In], Out, MarshalAs(UnmanagedType.LPArray)> ByVal arincData() As Short) As Short
+    Declare Function ar_put_573_frame Lib "CDEV_API.dll" (ByVal board As Short, ByVal numberWords As Integer, ByRef transmitCount As Integer, <[In], Out, MarshalAs(UnmanagedType.LPArray)> ByVal arincData() As Short) As Short
     Declare Function ar_putblock Lib "CDEV_API.dll" (ByVal board As Integer, ByVal channel As Integer, ByVal MaxWords As Integer, ByVal Offset717 As Integer, <[In], Out, MarshalAs(UnmanagedType.LPArray)> ByVal ARINCData() As Integer, ByRef ActualCount As Integer) As Integer
     Declare Function ar_putblock_multi_chan Lib "CDEV_API.dll" (ByVal board As Integer, ByVal maxMessages As Integer, <[In], Out, MarshalAs(UnmanagedType.LPArray)> ByVal channels() As Integer, <[In], Out, MarshalAs(UnmanagedType.LPArray)> ByVal data() As Integer, ByRef actualCount As Integer) As Integer
     Declare Function ar_putword Lib "CDEV_API.dll" (ByVal board As Short, ByVal channel As Short, ByVal xmit_data As Integer) As Short
