@@ -130,7 +130,7 @@ namespace ArincCsApp
                 sessionOpened = true;
 
                 // Query the device for it's firmware version number
-                pStatus = API.Get_Device_Config(device, 0, 20, ref fwVersion);
+                API.Get_Device_Config(device, 0, 20, ref fwVersion);
                 // Get_Board_Name writes the name into boardName; what it returns as a pointer is
                 // what gets displayed.
                 boardName1 = ar_get_boardname_as_managed_string((UInt32)(device), boardName);
@@ -141,8 +141,7 @@ namespace ArincCsApp
                 mainForm.tbFwVersion.Text = fwVersionMajor.ToString("X1") + "." + fwVersionMinor.ToString("X1");
             }
 
-            // pStatus here holds the result of Get_Device_Config, not Open_Session, so a failed
-            // query reports the open as failed even though sessionOpened is already true.
+            // pStatus here holds the result of Open_Session.
             if (pStatus == 1)
             {
                 deviceNumber = device;
@@ -243,11 +242,13 @@ namespace ArincCsApp
                         OutputMessage(string.Format("Set_Device_Config(ARU_TX_DISABLE) Failed for Device {0} Transmit Channel {1}" + Environment.NewLine, device, gTxChannel));
                 }
 
-                // This call overwrites pStatus, so a failure in the chain above is lost if this
-                // call returns 1.
-                pStatus = API.Set_573_Config(device, 17, 8);
-                if (pStatus != 1)
-                    OutputMessage(string.Format("Set_573_Config(ARU_TX_FIFO_ENABLE) Failed for Device {0} ARINC7 17 Transmit Channel" + Environment.NewLine, device));
+                // This call is made only when the configuration above succeeded.
+                if (pStatus == 1)
+                {
+                    pStatus = API.Set_573_Config(device, 17, 8);
+                    if (pStatus != 1)
+                        OutputMessage(string.Format("Set_573_Config(ARU_TX_FIFO_ENABLE) Failed for Device {0} ARINC7 17 Transmit Channel" + Environment.NewLine, device));
+                }
 
                 // When wrapping the bus, we need to set up the scheduled message
                 if (pStatus == 1 && (mainForm.wrapExtBus.Checked || mainForm.wrapIntBus.Checked))

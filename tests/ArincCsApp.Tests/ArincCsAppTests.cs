@@ -109,7 +109,7 @@ namespace ArincCsApp.Tests
             {
                 app.Click(f => f.btnStart);
                 app.WaitFor(@"^Set_Device_Config\(ARU_RECV_MODE\) Failed for Device 0 Receive Channel 0");
-                app.WaitFor(@"^Set_573_Config\(ARU_TX_FIFO_ENABLE\) Failed for Device 0");
+                Assert.DoesNotContain("Set_573_Config", app.Output);
                 Assert.False(Running);
 
                 app.Click(f => f.btnOpen);
