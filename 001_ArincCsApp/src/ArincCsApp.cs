@@ -30,7 +30,7 @@ namespace ArincCsApp
 
         public static string filePath = "ArincCsApp.log";
         public static StringBuilder boardName = new StringBuilder(256);
-        public static string boardName1;
+        public static string managedBoardName;
 
         public static AR_SCHEDULED_MSG_ENTRY_TYPE message = new AR_SCHEDULED_MSG_ENTRY_TYPE();
 
@@ -92,7 +92,6 @@ namespace ArincCsApp
             short       pStatus             = 4;
             UInt32      rx429word           = 0;
             AR_TIMETAG_TYPE rxTimeTag = new AR_TIMETAG_TYPE();
-            int i = 0;
             // if we're in monitor only mode or a scheduled transmit message is running we will receive
             if (mainForm.monitorOnly.Checked || message.rate != 0)
                 while (true)
@@ -133,7 +132,7 @@ namespace ArincCsApp
                 API.Get_Device_Config(device, 0, 20, ref fwVersion);
                 // Get_Board_Name writes the name into boardName; what it returns as a pointer is
                 // what gets displayed.
-                boardName1 = ar_get_boardname_as_managed_string((UInt32)(device), boardName);
+                managedBoardName = ar_get_boardname_as_managed_string((UInt32)(device), boardName);
                 // The high nibble of fwVersion is the major number and the low nibble the minor.
                 // For example, 0x23 gives major 2 and minor 3, shown as "2.3".
                 fwVersionMajor = (fwVersion & 0xF0) >> 4;
@@ -146,7 +145,7 @@ namespace ArincCsApp
             {
                 deviceNumber = device;
                 OutputMessage(string.Format("Successfully opened a session with Device {0}" + Environment.NewLine, device));
-                OutputMessage(string.Format("Detected an {0} having {1} transmit channels and {2} receive channels" + Environment.NewLine, boardName1, API.Num_TX_Chans(device), API.Num_RX_Chans(device)));
+                OutputMessage(string.Format("Detected an {0} having {1} transmit channels and {2} receive channels" + Environment.NewLine, managedBoardName, API.Num_TX_Chans(device), API.Num_RX_Chans(device)));
 
             }
             else
@@ -262,7 +261,7 @@ namespace ArincCsApp
                     // We want immediate scheduling every time
                     message.start = 0;
                     // pull the txCount
-                    message.txCount = uint.MaxValue; ;
+                    message.txCount = uint.MaxValue;
                     // pull the 429 word
                     message.data = (uint)(mainForm.numTransmitMessage.Value);
 
