@@ -32,11 +32,11 @@ namespace Arinc429Example
                 buf = new string(' ', 8);
 
             short
-                byte_0 = 0;
+                fw_version = 0;
 
             int
-                repetative_word = 0,
-                address_word = 0;
+                fw_version_major = 0,
+                fw_version_minor = 0;
 
             short
                 Status;
@@ -64,21 +64,21 @@ namespace Arinc429Example
                 Status = Arinc.ar_get_device_config(board,
                                                      0,
                                                      Arinc.ARU_FW_VERSION,
-                                                     ref byte_0);
+                                                     ref fw_version);
 
-                // Both words start from the same byte; only the masks below differ, so their order
+                // Both parts start from the same byte; only the masks below differ, so their order
                 // does not matter.
-                repetative_word = byte_0;
-                address_word = byte_0;
+                fw_version_major = fw_version;
+                fw_version_minor = fw_version;
 
                 // The firmware byte splits into two hex digits: 0x35 prints as "3.5", the upper
                 // nibble first and the lower nibble after the dot.
-                repetative_word = (repetative_word & 0xF0) >> 4;
-                address_word = address_word & 0x0F;
+                fw_version_major = (fw_version_major & 0xF0) >> 4;
+                fw_version_minor = fw_version_minor & 0x0F;
 
                 System.Console.WriteLine("CEI-x30 Board " + board +
-                                    " with f/w ver. " + repetative_word.ToString("X1") + "." +
-                                    address_word.ToString("X1") + " initialization successful.");
+                                    " with f/w ver. " + fw_version_major.ToString("X1") + "." +
+                                    fw_version_minor.ToString("X1") + " initialization successful.");
 
 
                 /* Perform self test */
@@ -93,9 +93,9 @@ namespace Arinc429Example
                     msg[loop_i].board = board;
                     msg[loop_i].rate = 50;
                     msg[loop_i].start = 0;
-                    // The same settings go on both entries; a txCount of -1 is passed for each,
-                    // and the channel and data words are set per entry below.
-                    msg[loop_i].txCount = -1;
+                    // The same settings go on both entries; a txCount of ARU_SCHED_MSG_INFINITE is
+                    // passed for each, and the channel and data words are set per entry below.
+                    msg[loop_i].txCount = Arinc.ARU_SCHED_MSG_INFINITE;
                 }
 
 
@@ -116,12 +116,12 @@ namespace Arinc429Example
                 Status = Arinc.ar_set_device_config(board,
                                                      channel_tx,
                                                      Arinc.ARU_RECV_MODE,
-                                                     0);
+                                                     Arinc.AR_WRAP_ON);
 
                 Status = Arinc.ar_set_device_config(board,
                                                      channel_rx,
                                                      Arinc.ARU_RECV_MODE,
-                                                     0);
+                                                     Arinc.AR_WRAP_ON);
 
 
                 /* Set time tag sysem reeolution */
